@@ -1,5 +1,21 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Form_Main
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -1152,4 +1168,70 @@ Partial Class Form_Main
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents Label_Title As System.Windows.Forms.Label
+    Friend WithEvents PB_Logo As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel_Wait As System.Windows.Forms.Panel
+    Friend WithEvents Label_Wait As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label_Total_Wallpapers As System.Windows.Forms.Label
+    Friend WithEvents Label_About As System.Windows.Forms.Label
+    Friend WithEvents Button_About As System.Windows.Forms.Button
+    Friend WithEvents Button_Close As System.Windows.Forms.Button
+    Friend WithEvents CMS_MDW As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TSM_Autoclose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Author As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_AuthorURL As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_Download_Wallpaper As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_Config As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_CkUpdates As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_Donate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_About As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_Exit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer_Autoclose As System.Windows.Forms.Timer
+    Friend WithEvents Label_AuthorName As System.Windows.Forms.Label
+    Friend WithEvents Label_AuthorURL As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents PB_BG_Form As System.Windows.Forms.PictureBox
+    Friend WithEvents PB_BG_Wallpaper As System.Windows.Forms.PictureBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label_AuthorCategory As System.Windows.Forms.Label
+    Friend WithEvents Button_Donate As System.Windows.Forms.Button
+    Friend WithEvents Button_Config As System.Windows.Forms.Button
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Button_BrowseGallery2 As System.Windows.Forms.Button
+    Friend WithEvents Label_RandomCat4 As System.Windows.Forms.Label
+    Friend WithEvents Label_RandomCat3 As System.Windows.Forms.Label
+    Friend WithEvents Label_RandomCat2 As System.Windows.Forms.Label
+    Friend WithEvents Label_RandomCat1 As System.Windows.Forms.Label
+    Friend WithEvents Button_SetWall_4 As System.Windows.Forms.Button
+    Friend WithEvents Button_SetWall_3 As System.Windows.Forms.Button
+    Friend WithEvents Button_SetWall_2 As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Button_SetWall_1 As System.Windows.Forms.Button
+    Friend WithEvents Button_BrowseGallery1 As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents CMS_Cat As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TSM_Cat_Select As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Cat_Deselect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button_Dwl_Categories As System.Windows.Forms.Button
+    Friend WithEvents Timer_Autostart As System.Windows.Forms.Timer
+    Friend WithEvents CMS_FullImage As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TSM_FU_SetWallpaper As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_FU_CopyImage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_FU_BrowseDirectory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer_Update As System.Windows.Forms.Timer
+    Friend WithEvents Timer_Close As System.Windows.Forms.Timer
+    Friend WithEvents Label_mydailywallpapercom As System.Windows.Forms.Label
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Label_Local_Walls_Count As System.Windows.Forms.Label
+    Friend WithEvents Button_Local_DIR As System.Windows.Forms.Button
 End Class
