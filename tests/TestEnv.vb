@@ -64,4 +64,14 @@ Friend Module TestEnv
         Return File.ReadAllText(my_File)
     End Function
 
+    ''' <summary>Clicks a control as the user does (a check box toggles first).</summary>
+    Public Sub ClickOn(my_Control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(my_Control, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Raises a mouse click with the given button on a control.</summary>
+    Public Sub MouseClickOn(my_Control As Control, my_Button As MouseButtons)
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(my_Control, {New MouseEventArgs(my_Button, 1, 5, 5, 0)})
+    End Sub
+
 End Module
