@@ -11,7 +11,7 @@ Public Class Form_About
 
     Private Sub Label_C_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_C.Click
 
-        Process.Start(WEB_Site_URL)
+        my_Open(WEB_Site_URL)
 
     End Sub
 

@@ -308,6 +308,9 @@ Public Class Form_Config
     ''' </summary>
     Private Sub CK_Resize_Crop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CK_Resize_Crop.Click, CK_Resize_Center.Click
 
+        ' A click on CK_Resize_Center may reach this handler before CK_Resize_Center_Click.
+        If sender Is CK_Resize_Center Then CK_Resize_Crop.Checked = Not CK_Resize_Center.Checked
+
         If CK_Resize_Crop.Checked = True Then
             MDW_WallpaperCrop = True
             CK_Resize_Center.Checked = False
@@ -372,7 +375,7 @@ Public Class Form_Config
 
 
     Private Sub Button_BrowseWallpapers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_BrowseWallpapers.Click
-        System.Diagnostics.Process.Start(MDW_WallpapersPIC_Path)
+        my_Open(MDW_WallpapersPIC_Path)
     End Sub
 
 

@@ -6,7 +6,7 @@ Public Class Form_Donate
     End Sub
 
     Private Sub Button_Donate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Donate.Click
-        Process.Start(WEB_Site_URL & "/donate.html")
+        my_Open(WEB_Site_URL & "/donate.html")
         Me.Close()
     End Sub
 

@@ -635,13 +635,13 @@ Public Class Form_Gallery
             ' A single category opens its own folder. Groups of several categories open the common
             ' wallpaper folder.
             If PRV_Categories.Count = 1 Then
-                If PRV_Categories(0) = "_LOCALWALLS" Then
-                    Process.Start(MDW_LocalGallery_DIR)
+                If PRV_Categories(0).ToString() = "_LOCALWALLS" Then
+                    my_Open(MDW_LocalGallery_DIR)
                 Else
-                    Process.Start(MDW_WallpapersPIC_Path & MDWcatDB(PRV_Categories(0)).MDWcategoryID)
+                    my_Open(MDW_WallpapersPIC_Path & MDWcatDB(PRV_Categories(0)).MDWcategoryID)
                 End If
             Else
-                Process.Start(MDW_WallpapersPIC_Path)
+                my_Open(MDW_WallpapersPIC_Path)
             End If
         Catch ex As Exception
             Update_LOG("ERROR [Button_Open_WDir_Click()] [" & ex.Message & "]", False, "", False)
@@ -947,7 +947,7 @@ Public Class Form_Gallery
 #End Region
 
     Private Sub Label_mydailywallpapercom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_mydailywallpapercom.Click
-        Process.Start(MDW_Wallpaper_Site_URL)
+        my_Open(MDW_Wallpaper_Site_URL)
     End Sub
 
 End Class

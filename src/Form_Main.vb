@@ -340,7 +340,7 @@ Partial Public Class Form_Main
 
     Private Sub TSM_FU_BrowseDirectory_Click(sender As Object, e As EventArgs) Handles TSM_FU_BrowseDirectory.Click
         Try
-            Process.Start(Path.GetDirectoryName(CStr(FORM_FullImage.Tag)))
+            my_Open(Path.GetDirectoryName(CStr(FORM_FullImage.Tag)))
             ' The full image form is disposed only after the folder has opened; any exception is
             ' ignored.
             FORM_FullImage.Dispose()
@@ -372,7 +372,7 @@ Partial Public Class Form_Main
 #Region "LINKS"
 
     Private Sub Label_mydailywallpapercom_Click(sender As Object, e As EventArgs) Handles Label_mydailywallpapercom.Click
-        Process.Start(MDW_Wallpaper_Site_URL)
+        my_Open(MDW_Wallpaper_Site_URL)
     End Sub
 
 #End Region
@@ -675,7 +675,7 @@ Partial Public Class Form_Main
 
     Private Sub Label_AuthorURL_Click(sender As Object, e As EventArgs) Handles Label_AuthorURL.Click, TSM_AuthorURL.Click
         Try
-            If MDW_activeWall.MDW_WallpaperACTIVE_AuthorURL <> "" Then Process.Start(MDW_activeWall.MDW_WallpaperACTIVE_AuthorURL)
+            If MDW_activeWall.MDW_WallpaperACTIVE_AuthorURL <> "" Then my_Open(MDW_activeWall.MDW_WallpaperACTIVE_AuthorURL)
         Catch ex As Exception
             Update_LOG("ERROR [Label_AuthorURL_Click()] [" & ex.Message & "]", False, "", False)
         End Try

@@ -291,6 +291,22 @@ Public Module Module_MDW
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Opens a web page or a folder in the desktop's browser or file manager. Mono on Linux does
+    ''' not pass them to xdg-open by itself (Process.Start fails), so there it is asked directly.
+    ''' </summary>
+    Public Sub my_Open(ByVal my_Target As String)
+        Try
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("xdg-open", """" & my_Target.Replace("\"c, "/"c) & """")
+            Else
+                Process.Start(my_Target)
+            End If
+        Catch ex As Exception
+            Update_LOG("ERROR [my_Open(" & my_Target & ")] [" & ex.Message & "]", False, "", False)
+        End Try
+    End Sub
+
 #End Region
 
 #Region "WEB"
@@ -468,9 +484,13 @@ Public Module Module_MDW
                     If tmp_Bitmap Is Nothing Then Return False
                     Dim tmp_Dir As String = Get_Folder(my_Dest)
                     If tmp_Dir <> "" Then IO.Directory.CreateDirectory(tmp_Dir)
-                    Using tmp_FS As New IO.FileStream(my_Dest, IO.FileMode.Create)
+                    ' Written aside and moved in, so a reader (the gallery's loader) never meets a
+                    ' half-written file.
+                    Using tmp_FS As New IO.FileStream(my_Dest & ".tmp", IO.FileMode.Create)
                         tmp_Bitmap.Save(tmp_FS, Imaging.ImageFormat.Jpeg)
                     End Using
+                    If IO.File.Exists(my_Dest) Then IO.File.Delete(my_Dest)
+                    IO.File.Move(my_Dest & ".tmp", my_Dest)
                 End Using
             End Using
             Return True
@@ -644,7 +664,14 @@ Public Module Module_MDW
                     my_Wall.MDW_Wallpaper_Errors = "No category selected"
                     Return ""
                 End If
-                my_CatIndex = tmp_Ticked(PRV_Random.Next(tmp_Ticked.Count))
+                ' A category with nothing left (all loaded, removed or too small) gives way to the
+                ' other ticked ones, in random order.
+                Do While tmp_Ticked.Count > 0
+                    my_CatIndex = tmp_Ticked(PRV_Random.Next(tmp_Ticked.Count))
+                    tmp_Ticked.Remove(my_CatIndex)
+                    If Select_Random_Wallpaper(my_Wall, True, my_CatIndex, HT_Loaded, my_HT_Removed, my_Wall_Dir, False) = "!" Then Return "!"
+                Loop
+                Return ""
             End If
             Dim tmp_Cat As STC_Category = MDWcatDB(my_CatIndex)
 

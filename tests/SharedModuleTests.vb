@@ -6,6 +6,7 @@ Public Class SharedModuleTests
         Assert.Equal("sea", Parse_Page_Data(my_Line, "#tag#|#", False, False, False, True))
         Assert.Equal("Sea and Coast", Parse_Page_Data(my_Line, "#desc#|#", False, False, False, True))
         Assert.Equal("", Parse_Page_Data(my_Line, "#row#|#", False, False, False, True))
+        Assert.Equal("", Parse_Page_Data("#tag#sea", "#tag#|#", False, False, False, True))
     End Sub
 
 End Class

@@ -43,12 +43,21 @@ Friend Module TestEnv
         Return True
     End Function
 
-    ''' <summary>Starts from an empty data folder with the given settings and no form open.</summary>
-    Public Sub FreshStart(ParamArray my_Settings() As String)
+    ''' <summary>Disposes the tray icon (Mono leaves it out of the form's components, and its finalizer
+    ''' hangs the run's end) and every open form, and clears the exit flags.</summary>
+    Public Sub CloseAll()
+        If Forms().m_Form_Main IsNot Nothing Then Forms().m_Form_Main.NotifyIcon_MDW.Dispose()
         For Each my_Form As Form In Application.OpenForms.Cast(Of Form)().ToList()
             my_Form.Dispose()
         Next
         Forms().Form_Main = Nothing
+        PRG_Exit = False
+        DAT_Dialog = False
+    End Sub
+
+    ''' <summary>Starts from an empty data folder with the given settings and no form open.</summary>
+    Public Sub FreshStart(ParamArray my_Settings() As String)
+        CloseAll()
         If Directory.Exists(DAT_Path) Then Directory.Delete(DAT_Path, True)
         Directory.CreateDirectory(DAT_Path)
         For i As Integer = 0 To my_Settings.Length - 1 Step 2
@@ -75,3 +84,13 @@ Friend Module TestEnv
     End Sub
 
 End Module
+
+''' <summary>A test of the program's windows: whatever it leaves open is closed after it.</summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+
+End Class
