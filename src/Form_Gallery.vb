@@ -675,58 +675,7 @@ Public Class Form_Gallery
             'standard category
             MDWcategoriesList_res = MDWcategoriesList
         Else
-            'gruop by first cat sites result
-            Dim my_DeviantArt_Added As Boolean
-            Dim my_bdsm_Added As Boolean
-            MDWcategoriesList_res.Add("#category# #desc#Various Wallpapers Sites#")
-            Dim my_GROUP_HT As New Hashtable
-            Dim my_GROUP As String = ""
-            Dim my_Item As String = ""
-            Dim my_Cat_Row As String = ""
-            Dim my_desc As String = ""
-            Dim my_Row_Add As String = ""
-            Dim my_Row_Add_End As String = ""
-            For Each my_Item In MDWcategoriesList
-                ' And binds tighter than Or, so "#ck#" rows are always taken and "#ck.disabled#"
-                ' rows only when DEBUG_alsoDisabled is set.
-                If my_Item.StartsWith("#ck#") Or my_Item.StartsWith("#ck.disabled#") And DEBUG_alsoDisabled Then
-                    my_GROUP = Parse_Page_Data(my_Item, "#group#|#", False, False, False, True)
-                    If my_GROUP = "" Then
-                        my_GROUP = Parse_Page_Data(my_Item, "#desc#|#", False, False, False, True)
-                    End If
-                    If my_Item.Contains("#row#") Then
-                        my_Row_Add = "#Z_ROW-2# "
-                        my_Row_Add_End = " #row#"
-                        If my_bdsm_Added = False Then MDWcategoriesList_res.Add("#Z_ROW-1# #category# #desc#Special categories (NSFW)#")
-                        my_bdsm_Added = True
-                    ElseIf my_GROUP.Contains("DArt: ") Then
-                        my_Row_Add = "#Y_ROW-2# "
-                        my_Row_Add_End = ""
-                        If my_DeviantArt_Added = False Then MDWcategoriesList_res.Add("#Y_ROW-1# #category# #desc#DeviantArt#")
-                        my_DeviantArt_Added = True
-                    Else
-                        my_Row_Add = ""
-                        my_Row_Add_End = ""
-                    End If
-                    ' Groups are de-duplicated by name. The first category seen for a group
-                    ' decides its row prefix.
-                    If my_GROUP_HT.ContainsKey(my_GROUP) = False Then
-                        my_GROUP_HT.Add(my_GROUP, my_GROUP)
-                        'add the category
-                        MDWcategoriesList_res.Add(my_Row_Add & "#ck# #desc#" & my_GROUP & "# #tag#@GROUP:" & my_GROUP & "#" & my_Row_Add_End)
-                    End If
-                End If
-            Next
-            ' The Y/Z prefixes only steer the sort. Each header ("-1") sorts ahead of its rows
-            ' ("-2"), and the DeviantArt (Y) and NSFW (Z) blocks come after the plain "#ck#" rows.
-            ' The prefixes are stripped right after.
-            MDWcategoriesList_res.Sort()
-            For index As Integer = 0 To MDWcategoriesList_res.Count - 1
-                MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Z_ROW-1# ", "")
-                MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Z_ROW-2# ", "")
-                MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Y_ROW-1# ", "")
-                MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Y_ROW-2# ", "")
-            Next
+            MDWcategoriesList_res = Group_Categories_List(DEBUG_alsoDisabled)
         End If
         ' The local directory section is always placed first, ahead of either grouping.
         MDWcategoriesList_local.Add("#category# #desc#Local Wallpapers Directory#")
@@ -736,115 +685,24 @@ Public Class Form_Gallery
             MDWcategoriesList_local.Add(my_Row)
         Next
         MDWcategoriesList_res = MDWcategoriesList_local
-        While Panel_Wallpapers_Category.Controls.Count <> 0
-            Panel_Wallpapers_Category.Controls.Remove(Panel_Wallpapers_Category.Controls(0))
-        End While
-
-        Dim Cat_Desc As String = ""
-        Dim Index_Row As Integer = -1
-        Dim Index_Page As Integer = 0
-        Dim Index_Cols As Integer = -1
-        Dim Cat_Height As Integer = 13
-        Dim Cat_Row As Integer = 24
-        Dim Cat_Row_W As Integer = Panel_Wallpapers_Category.Width - 34
-        Dim Cat_Width As Integer = 150
-        Dim Cat_Cols As Integer = Math.Floor((Panel_Wallpapers_Category.Width - 42) / Cat_Width)
-        ' With the designer width of 803: Cat_Cols = floor(761 / 150) = 5, and Cat_Width_Multi =
-        ' floor((750 + 3) / 2) = 376, so "#row#" buttons go two per row.
-        Dim Cat_Width_Multi As Integer = Math.Floor(((Cat_Width * Cat_Cols) + (Cat_Cols - 2)) / 2)
-        Dim Cat_Rows_Title As Integer = 2
-        Dim is_Row_Multiple As Boolean = False
-        Dim my_Row_First As Boolean = False
-        Dim my_Cat_width_temp As Integer
-        Dim my_Cat_Cols_Temp As Integer
-        For Each Cat_Desc In MDWcategoriesList_res
-            ' Same precedence as the grouping loop: disabled titles appear only with
-            ' DEBUG_alsoDisabled.
-            If Cat_Desc.StartsWith("#category#") Or Cat_Desc.StartsWith("#category.disabled#") And DEBUG_alsoDisabled Then
-                my_Row_First = True
-                Index_Cols = -1
-                'categoy: group
-                Index_Row += 1
-                'title label cat
-                Dim Label As New Label
-                Label.AutoSize = True
-                Label.BackColor = Color.Transparent
-                Label.Location = New Point(31, (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
-                Label.Tag = "-"
-                Label.Text = Parse_Page_Data(Cat_Desc, "#desc#|#", False, False, False, True)
-                'line cat
-                Dim Button_line As New Label
-                Button_line.Text = ""
-                Button_line.AutoSize = False
-                Button_line.BorderStyle = BorderStyle.FixedSingle
-                Button_line.BackColor = Color.Transparent
-                Button_line.Size = New Point(Cat_Row_W, 1)
-                Button_line.Tag = "-"
-                Button_line.Location = New Point(4, 7 + (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
-                Panel_Wallpapers_Category.Controls.Add(Label)
-                Panel_Wallpapers_Category.Controls.Add(Button_line)
-
-                Label.BringToFront()
-                Index_Page += 1
-            ElseIf Cat_Desc.StartsWith("#ck#") Or Cat_Desc.StartsWith("#ck.disabled#") And DEBUG_alsoDisabled Then
-                If Cat_Desc.Contains("#row#") Then
-                    ' 666 pushes the column past any column count, so the increment below wraps to
-                    ' a new row whenever the layout switches between half-width "#row#" buttons
-                    ' and normal ones.
-                    If is_Row_Multiple = False Then Index_Cols = 666
-                    is_Row_Multiple = True
-                    my_Cat_width_temp = Cat_Width_Multi
-                    my_Cat_Cols_Temp = Cat_Rows_Title
-                Else
-                    If is_Row_Multiple Then Index_Cols = 666
-                    is_Row_Multiple = False
-                    my_Cat_width_temp = Cat_Width
-                    my_Cat_Cols_Temp = Cat_Cols
-                End If
-                'new category
-                Index_Cols += 1
-                ' Both statements after Then run only on wrap; the first button after a title
-                ' stays on the title's row, because the title already advanced Index_Row.
-                If Index_Cols >= my_Cat_Cols_Temp Then Index_Cols = 0 : If my_Row_First = False Then Index_Row += 1
-                my_Row_First = False
-                Dim Button As New Button
-                Button.AutoSize = False
-                Button.Cursor = Cursors.Hand
-                Button.FlatStyle = FlatStyle.Flat
-                Button.FlatAppearance.BorderSize = 1
-                Button.FlatAppearance.BorderColor = Color.Black
-                Button.FlatAppearance.MouseOverBackColor = Color.Yellow
-                Button.BackColor = Color.AliceBlue
-                Button.Size = New Point(my_Cat_width_temp, Cat_Row)
-                ' Index_Page was already incremented by the title, so the first group sits below
-                ' its title: title y = 10, first button y = 13 + 2 + 8 + 5 = 28.
-                Button.Location = New Point(4 + (Index_Cols * my_Cat_width_temp) + 2 + (Index_Cols * 2), (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + ((Index_Page - 1) * 8) + (Index_Page * 5))
-                ' The tag is either "@GROUP:" plus a group name or a category ID.
-                ' Load_Gallery_Category branches on that prefix.
-                Button.Tag = (Parse_Page_Data(Cat_Desc, "#tag#|#", False, False, False, True))
-                Button.Text = Parse_Page_Data(Cat_Desc, "#desc#|#", False, False, False, True).Replace("DArt: ", "")
-                If Button.Text.Contains("nudity") Then Button.BackColor = Color.HotPink
-                AddHandler Button.MouseClick, AddressOf Load_Gallery_Category
-                Panel_Wallpapers_Category.Controls.Add(Button)
-
-            End If
-        Next
-        ' A borderless 10 px spacer after the last row leaves a margin at the bottom of the
-        ' scrolled panel.
-        Index_Row += 1
-        Dim Button_line_label As New Label
-        Button_line_label.Text = ""
-        Button_line_label.AutoSize = False
-        Button_line_label.BorderStyle = BorderStyle.None
-        Button_line_label.BackColor = Color.Transparent
-        Button_line_label.Size = New Point(Cat_Row_W, 10)
-        Button_line_label.Tag = "-"
-        Button_line_label.Location = New Point(4, 7 + (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
-        Panel_Wallpapers_Category.Controls.Add(Button_line_label)
+        Layout_Categories(Panel_Wallpapers_Category, MDWcategoriesList_res, DEBUG_alsoDisabled, AddressOf New_Category_Button)
 
         Button_GroupBy.Enabled = True
         Panel_Wallpapers_Category.AutoScroll = True
     End Sub
+
+    Private Function New_Category_Button(ByVal my_Tag As String) As Control
+        Dim Button As New Button
+        Button.AutoSize = False
+        Button.Cursor = Cursors.Hand
+        Button.FlatStyle = FlatStyle.Flat
+        Button.FlatAppearance.BorderSize = 1
+        Button.FlatAppearance.BorderColor = Color.Black
+        Button.FlatAppearance.MouseOverBackColor = Color.Yellow
+        Button.BackColor = Color.AliceBlue
+        AddHandler Button.MouseClick, AddressOf Load_Gallery_Category
+        Return Button
+    End Function
 
     Private Sub Button_GroupBy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_GroupBy.Click
         If Button_GroupBy.Tag = "C" Then

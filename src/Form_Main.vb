@@ -858,149 +858,29 @@ Partial Public Class Form_Main
 
     ''' <summary>
     ''' One CheckBox per category under each site (MDW_GroupBySites) or one per group (Tag
-    ''' "@GROUP:" and the group), laid out as Form_Gallery.build_Gallery_Categories lays out its
-    ''' buttons.
+    ''' "@GROUP:" and the group), laid out as the gallery lays out its buttons.
     ''' </summary>
     Friend Sub build_Categories()
         Panel_Wallpapers_Category.AutoScroll = False
-        Dim DEBUG_alsoDisabled As Boolean = False
-        If Config_Read("DEBUG_alsoDisabled", "", False) = "Y" Then DEBUG_alsoDisabled = True
-        Dim MDWcategoriesList_res As New ArrayList
-
+        Dim DEBUG_alsoDisabled As Boolean = (Config_Read("DEBUG_alsoDisabled", "", False) = "Y")
         If MDW_GroupBySites = True Then
-            MDWcategoriesList_res = MDWcategoriesList
+            Layout_Categories(Panel_Wallpapers_Category, MDWcategoriesList, DEBUG_alsoDisabled, AddressOf new_Category_Box)
         Else
-            Dim my_DeviantArt_Added As Boolean
-            Dim my_bdsm_Added As Boolean
-            MDWcategoriesList_res.Add("#category# #desc#Various Wallpapers Sites#")
-            Dim my_GROUP_HT As New Hashtable
-            Dim my_GROUP As String = ""
-            Dim my_Row_Add As String = ""
-            Dim my_Row_Add_End As String = ""
-            For Each my_Item As String In MDWcategoriesList
-                If my_Item.StartsWith("#ck#") Or my_Item.StartsWith("#ck.disabled#") And DEBUG_alsoDisabled Then
-                    my_GROUP = Parse_Page_Data(my_Item, "#group#|#", False, False, False, True)
-                    If my_GROUP = "" Then
-                        my_GROUP = Parse_Page_Data(my_Item, "#desc#|#", False, False, False, True)
-                    End If
-                    If my_Item.Contains("#row#") Then
-                        my_Row_Add = "#Z_ROW-2# "
-                        my_Row_Add_End = " #row#"
-                        If my_bdsm_Added = False Then MDWcategoriesList_res.Add("#Z_ROW-1# #category# #desc#Special categories (NSFW)#")
-                        my_bdsm_Added = True
-                    ElseIf my_GROUP.Contains("DArt: ") Then
-                        my_Row_Add = "#Y_ROW-2# "
-                        my_Row_Add_End = ""
-                        If my_DeviantArt_Added = False Then MDWcategoriesList_res.Add("#Y_ROW-1# #category# #desc#DeviantArt#")
-                        my_DeviantArt_Added = True
-                    Else
-                        my_Row_Add = ""
-                        my_Row_Add_End = ""
-                    End If
-                    If my_GROUP_HT.ContainsKey(my_GROUP) = False Then
-                        my_GROUP_HT.Add(my_GROUP, my_GROUP)
-                        MDWcategoriesList_res.Add(my_Row_Add & "#ck# #desc#" & my_GROUP & "# #tag#@GROUP:" & my_GROUP & "#" & my_Row_Add_End)
-                    End If
-                End If
-            Next
-            ' As in Form_Gallery: the Y/Z prefixes only steer the sort and are stripped after it.
-            MDWcategoriesList_res.Sort()
-            For index As Integer = 0 To MDWcategoriesList_res.Count - 1
-                MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Z_ROW-1# ", "")
-                MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Z_ROW-2# ", "")
-                MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Y_ROW-1# ", "")
-                MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Y_ROW-2# ", "")
-            Next
+            Layout_Categories(Panel_Wallpapers_Category, Group_Categories_List(DEBUG_alsoDisabled), DEBUG_alsoDisabled, AddressOf new_Category_Box)
         End If
-        While Panel_Wallpapers_Category.Controls.Count <> 0
-            Panel_Wallpapers_Category.Controls(0).Dispose()
-        End While
-
-        Dim Index_Row As Integer = -1
-        Dim Index_Page As Integer = 0
-        Dim Index_Cols As Integer = -1
-        Dim Cat_Height As Integer = 13
-        Dim Cat_Row As Integer = 24
-        Dim Cat_Row_W As Integer = Panel_Wallpapers_Category.Width - 34
-        Dim Cat_Width As Integer = 150
-        Dim Cat_Cols As Integer = Math.Floor((Panel_Wallpapers_Category.Width - 42) / Cat_Width)
-        Dim Cat_Width_Multi As Integer = Math.Floor(((Cat_Width * Cat_Cols) + (Cat_Cols - 2)) / 2)
-        Dim Cat_Rows_Title As Integer = 2
-        Dim is_Row_Multiple As Boolean = False
-        Dim my_Row_First As Boolean = False
-        Dim my_Cat_width_temp As Integer
-        Dim my_Cat_Cols_Temp As Integer
-        For Each Cat_Desc As String In MDWcategoriesList_res
-            If Cat_Desc.StartsWith("#category#") Or Cat_Desc.StartsWith("#category.disabled#") And DEBUG_alsoDisabled Then
-                my_Row_First = True
-                Index_Cols = -1
-                Index_Row += 1
-                'title label cat
-                Dim Label As New Label
-                Label.AutoSize = True
-                Label.BackColor = Color.Transparent
-                Label.Location = New Point(31, (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
-                Label.Tag = "-"
-                Label.Text = Parse_Page_Data(Cat_Desc, "#desc#|#", False, False, False, True)
-                'line cat
-                Dim Button_line As New Label
-                Button_line.Text = ""
-                Button_line.AutoSize = False
-                Button_line.BorderStyle = BorderStyle.FixedSingle
-                Button_line.BackColor = Color.Transparent
-                Button_line.Size = New Size(Cat_Row_W, 1)
-                Button_line.Tag = "-"
-                Button_line.Location = New Point(4, 7 + (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
-                Panel_Wallpapers_Category.Controls.Add(Label)
-                Panel_Wallpapers_Category.Controls.Add(Button_line)
-                Label.BringToFront()
-                Index_Page += 1
-            ElseIf Cat_Desc.StartsWith("#ck#") Or Cat_Desc.StartsWith("#ck.disabled#") And DEBUG_alsoDisabled Then
-                If Cat_Desc.Contains("#row#") Then
-                    If is_Row_Multiple = False Then Index_Cols = 666
-                    is_Row_Multiple = True
-                    my_Cat_width_temp = Cat_Width_Multi
-                    my_Cat_Cols_Temp = Cat_Rows_Title
-                Else
-                    If is_Row_Multiple Then Index_Cols = 666
-                    is_Row_Multiple = False
-                    my_Cat_width_temp = Cat_Width
-                    my_Cat_Cols_Temp = Cat_Cols
-                End If
-                Index_Cols += 1
-                If Index_Cols >= my_Cat_Cols_Temp Then Index_Cols = 0 : If my_Row_First = False Then Index_Row += 1
-                my_Row_First = False
-                Dim my_CK As New CheckBox
-                my_CK.AutoSize = False
-                my_CK.Cursor = Cursors.Hand
-                my_CK.BackColor = Color.Transparent
-                my_CK.Size = New Size(my_Cat_width_temp, Cat_Row)
-                my_CK.Location = New Point(4 + (Index_Cols * my_Cat_width_temp) + 2 + (Index_Cols * 2), (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + ((Index_Page - 1) * 8) + (Index_Page * 5))
-                ' The tag is either "@GROUP:" plus a group name or a category ID, as
-                ' TSM_Cat_Select_Click expects.
-                my_CK.Tag = Parse_Page_Data(Cat_Desc, "#tag#|#", False, False, False, True)
-                my_CK.Text = Parse_Page_Data(Cat_Desc, "#desc#|#", False, False, False, True).Replace("DArt: ", "")
-                If my_CK.Text.Contains("nudity") Then my_CK.BackColor = Color.HotPink
-                my_CK.Checked = is_Category_Ticked(CStr(my_CK.Tag))
-                AddHandler my_CK.CheckedChanged, AddressOf CK_Category_CheckedChanged
-                Panel_Wallpapers_Category.Controls.Add(my_CK)
-            End If
-        Next
-        ' A borderless 10 px spacer after the last row leaves a margin at the bottom.
-        Index_Row += 1
-        Dim Button_line_label As New Label
-        Button_line_label.Text = ""
-        Button_line_label.AutoSize = False
-        Button_line_label.BorderStyle = BorderStyle.None
-        Button_line_label.BackColor = Color.Transparent
-        Button_line_label.Size = New Size(Cat_Row_W, 10)
-        Button_line_label.Tag = "-"
-        Button_line_label.Location = New Point(4, 7 + (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
-        Panel_Wallpapers_Category.Controls.Add(Button_line_label)
-
         Panel_Wallpapers_Category.AutoScroll = True
         Panel_Wallpapers_Category.Enabled = Not MDW_LocalGallery
     End Sub
+
+    Private Function new_Category_Box(my_Tag As String) As Control
+        Dim my_CK As New CheckBox
+        my_CK.AutoSize = False
+        my_CK.Cursor = Cursors.Hand
+        my_CK.BackColor = Color.Transparent
+        my_CK.Checked = is_Category_Ticked(my_Tag)
+        AddHandler my_CK.CheckedChanged, AddressOf CK_Category_CheckedChanged
+        Return my_CK
+    End Function
 
     ''' <summary>
     ''' True when a CheckBox tag names MDWcatDB(i): its ID, or "@GROUP:" and its group.

@@ -622,6 +622,177 @@ Public Module Module_MDW
 
 #End Region
 
+#Region "CATEGORIES"
+
+    ''' <summary>
+    ''' The categories list regrouped by category, as the main window and the gallery show it:
+    ''' one "#ck#" entry a group (tag "@GROUP:" and the group) under one header, the "DArt: "
+    ''' groups and the "#row#" ones in blocks of their own after it.
+    ''' </summary>
+    Public Function Group_Categories_List(ByVal DEBUG_alsoDisabled As Boolean) As ArrayList
+        Dim MDWcategoriesList_res As New ArrayList
+        'gruop by first cat sites result
+        Dim my_DeviantArt_Added As Boolean
+        Dim my_bdsm_Added As Boolean
+        MDWcategoriesList_res.Add("#category# #desc#Various Wallpapers Sites#")
+        Dim my_GROUP_HT As New Hashtable
+        Dim my_GROUP As String = ""
+        Dim my_Item As String = ""
+        Dim my_Cat_Row As String = ""
+        Dim my_desc As String = ""
+        Dim my_Row_Add As String = ""
+        Dim my_Row_Add_End As String = ""
+        For Each my_Item In MDWcategoriesList
+            ' And binds tighter than Or, so "#ck#" rows are always taken and "#ck.disabled#"
+            ' rows only when DEBUG_alsoDisabled is set.
+            If my_Item.StartsWith("#ck#") Or my_Item.StartsWith("#ck.disabled#") And DEBUG_alsoDisabled Then
+                my_GROUP = Parse_Page_Data(my_Item, "#group#|#", False, False, False, True)
+                If my_GROUP = "" Then
+                    my_GROUP = Parse_Page_Data(my_Item, "#desc#|#", False, False, False, True)
+                End If
+                If my_Item.Contains("#row#") Then
+                    my_Row_Add = "#Z_ROW-2# "
+                    my_Row_Add_End = " #row#"
+                    If my_bdsm_Added = False Then MDWcategoriesList_res.Add("#Z_ROW-1# #category# #desc#Special categories (NSFW)#")
+                    my_bdsm_Added = True
+                ElseIf my_GROUP.Contains("DArt: ") Then
+                    my_Row_Add = "#Y_ROW-2# "
+                    my_Row_Add_End = ""
+                    If my_DeviantArt_Added = False Then MDWcategoriesList_res.Add("#Y_ROW-1# #category# #desc#DeviantArt#")
+                    my_DeviantArt_Added = True
+                Else
+                    my_Row_Add = ""
+                    my_Row_Add_End = ""
+                End If
+                ' Groups are de-duplicated by name. The first category seen for a group
+                ' decides its row prefix.
+                If my_GROUP_HT.ContainsKey(my_GROUP) = False Then
+                    my_GROUP_HT.Add(my_GROUP, my_GROUP)
+                    'add the category
+                    MDWcategoriesList_res.Add(my_Row_Add & "#ck# #desc#" & my_GROUP & "# #tag#@GROUP:" & my_GROUP & "#" & my_Row_Add_End)
+                End If
+            End If
+        Next
+        ' The Y/Z prefixes only steer the sort. Each header ("-1") sorts ahead of its rows
+        ' ("-2"), and the DeviantArt (Y) and NSFW (Z) blocks come after the plain "#ck#" rows.
+        ' The prefixes are stripped right after.
+        MDWcategoriesList_res.Sort()
+        For index As Integer = 0 To MDWcategoriesList_res.Count - 1
+            MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Z_ROW-1# ", "")
+            MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Z_ROW-2# ", "")
+            MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Y_ROW-1# ", "")
+            MDWcategoriesList_res(index) = Replace(MDWcategoriesList_res(index), "#Y_ROW-2# ", "")
+        Next
+        Return MDWcategoriesList_res
+    End Function
+
+    ''' <summary>
+    ''' Lays the list out in the panel: a title and a line for each site header, then a row of
+    ''' items made by my_New_Item (given the entry's tag) for its entries, "#row#" ones two a row.
+    ''' </summary>
+    Public Sub Layout_Categories(ByVal my_Panel As Panel, ByVal MDWcategoriesList_res As ArrayList, ByVal DEBUG_alsoDisabled As Boolean, ByVal my_New_Item As Func(Of String, Control))
+        While my_Panel.Controls.Count <> 0
+            my_Panel.Controls.Remove(my_Panel.Controls(0))
+        End While
+
+        Dim Cat_Desc As String = ""
+        Dim Index_Row As Integer = -1
+        Dim Index_Page As Integer = 0
+        Dim Index_Cols As Integer = -1
+        Dim Cat_Height As Integer = 13
+        Dim Cat_Row As Integer = 24
+        Dim Cat_Row_W As Integer = my_Panel.Width - 34
+        Dim Cat_Width As Integer = 150
+        Dim Cat_Cols As Integer = Math.Floor((my_Panel.Width - 42) / Cat_Width)
+        ' With the designer width of 803: Cat_Cols = floor(761 / 150) = 5, and Cat_Width_Multi =
+        ' floor((750 + 3) / 2) = 376, so "#row#" buttons go two per row.
+        Dim Cat_Width_Multi As Integer = Math.Floor(((Cat_Width * Cat_Cols) + (Cat_Cols - 2)) / 2)
+        Dim Cat_Rows_Title As Integer = 2
+        Dim is_Row_Multiple As Boolean = False
+        Dim my_Row_First As Boolean = False
+        Dim my_Cat_width_temp As Integer
+        Dim my_Cat_Cols_Temp As Integer
+        For Each Cat_Desc In MDWcategoriesList_res
+            ' Same precedence as the grouping loop: disabled titles appear only with
+            ' DEBUG_alsoDisabled.
+            If Cat_Desc.StartsWith("#category#") Or Cat_Desc.StartsWith("#category.disabled#") And DEBUG_alsoDisabled Then
+                my_Row_First = True
+                Index_Cols = -1
+                'categoy: group
+                Index_Row += 1
+                'title label cat
+                Dim Label As New Label
+                Label.AutoSize = True
+                Label.BackColor = Color.Transparent
+                Label.Location = New Point(31, (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
+                Label.Tag = "-"
+                Label.Text = Parse_Page_Data(Cat_Desc, "#desc#|#", False, False, False, True)
+                'line cat
+                Dim Button_line As New Label
+                Button_line.Text = ""
+                Button_line.AutoSize = False
+                Button_line.BorderStyle = BorderStyle.FixedSingle
+                Button_line.BackColor = Color.Transparent
+                Button_line.Size = New Point(Cat_Row_W, 1)
+                Button_line.Tag = "-"
+                Button_line.Location = New Point(4, 7 + (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
+                my_Panel.Controls.Add(Label)
+                my_Panel.Controls.Add(Button_line)
+
+                Label.BringToFront()
+                Index_Page += 1
+            ElseIf Cat_Desc.StartsWith("#ck#") Or Cat_Desc.StartsWith("#ck.disabled#") And DEBUG_alsoDisabled Then
+                If Cat_Desc.Contains("#row#") Then
+                    ' 666 pushes the column past any column count, so the increment below wraps to
+                    ' a new row whenever the layout switches between half-width "#row#" buttons
+                    ' and normal ones.
+                    If is_Row_Multiple = False Then Index_Cols = 666
+                    is_Row_Multiple = True
+                    my_Cat_width_temp = Cat_Width_Multi
+                    my_Cat_Cols_Temp = Cat_Rows_Title
+                Else
+                    If is_Row_Multiple Then Index_Cols = 666
+                    is_Row_Multiple = False
+                    my_Cat_width_temp = Cat_Width
+                    my_Cat_Cols_Temp = Cat_Cols
+                End If
+                'new category
+                Index_Cols += 1
+                ' Both statements after Then run only on wrap; the first button after a title
+                ' stays on the title's row, because the title already advanced Index_Row.
+                If Index_Cols >= my_Cat_Cols_Temp Then Index_Cols = 0 : If my_Row_First = False Then Index_Row += 1
+                my_Row_First = False
+                Dim my_Tag As String = Parse_Page_Data(Cat_Desc, "#tag#|#", False, False, False, True)
+                Dim Button As Control = my_New_Item(my_Tag)
+                Button.Size = New Point(my_Cat_width_temp, Cat_Row)
+                ' Index_Page was already incremented by the title, so the first group sits below
+                ' its title: title y = 10, first button y = 13 + 2 + 8 + 5 = 28.
+                Button.Location = New Point(4 + (Index_Cols * my_Cat_width_temp) + 2 + (Index_Cols * 2), (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + ((Index_Page - 1) * 8) + (Index_Page * 5))
+                ' The tag is either "@GROUP:" plus a group name or a category ID.
+                ' Load_Gallery_Category and TSM_Cat_Select_Click branch on that prefix.
+                Button.Tag = my_Tag
+                Button.Text = Parse_Page_Data(Cat_Desc, "#desc#|#", False, False, False, True).Replace("DArt: ", "")
+                If Button.Text.Contains("nudity") Then Button.BackColor = Color.HotPink
+                my_Panel.Controls.Add(Button)
+
+            End If
+        Next
+        ' A borderless 10 px spacer after the last row leaves a margin at the bottom of the
+        ' scrolled panel.
+        Index_Row += 1
+        Dim Button_line_label As New Label
+        Button_line_label.Text = ""
+        Button_line_label.AutoSize = False
+        Button_line_label.BorderStyle = BorderStyle.None
+        Button_line_label.BackColor = Color.Transparent
+        Button_line_label.Size = New Point(Cat_Row_W, 10)
+        Button_line_label.Tag = "-"
+        Button_line_label.Location = New Point(4, 7 + (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
+        my_Panel.Controls.Add(Button_line_label)
+    End Sub
+
+#End Region
+
 #Region "WALLPAPERS"
 
     ''' <summary>

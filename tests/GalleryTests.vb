@@ -24,18 +24,6 @@ Public Class GalleryTests
         Return WaitUntil(Function() StubLog("MDW_XDG_LOG").Substring(my_Old).Contains(my_Folder & vbLf), 5)
     End Function
 
-    ''' <summary>A new folder in the data folder with a blank image for each name.</summary>
-    Private Function Image_Folder(ParamArray my_Files() As String) As String
-        Dim my_Dir As String = DAT_Path.Replace("\", "/") & "Pics" & Now.Ticks & "/"
-        Directory.CreateDirectory(my_Dir)
-        For Each my_File As String In my_Files
-            Using my_Bitmap As New Bitmap(320, 180)
-                my_Bitmap.Save(my_Dir & my_File, Imaging.ImageFormat.Png)
-            End Using
-        Next
-        Return my_Dir
-    End Function
-
     <Fact>
     Public Sub Category_group_and_direct_buttons_load_thumbnails_and_a_click_saves_or_sets_one()
         Dim my_Gallery = Open_Gallery()

@@ -83,6 +83,19 @@ Friend Module TestEnv
         GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(my_Control, {New MouseEventArgs(my_Button, 1, 5, 5, 0)})
     End Sub
 
+    ''' <summary>A folder in the data folder with a blank image for each name.</summary>
+    Public Function Image_Folder(ParamArray my_Files() As String) As String
+        Dim my_Dir As String = DAT_Path.Replace("\", "/") & "Pics" & Now.Ticks & "/"
+        Directory.CreateDirectory(my_Dir)
+        For Each my_File As String In my_Files
+            Directory.CreateDirectory(Path.GetDirectoryName(my_Dir & my_File))
+            Using my_Bitmap As New Bitmap(320, 180)
+                my_Bitmap.Save(my_Dir & my_File, Imaging.ImageFormat.Png)
+            End Using
+        Next
+        Return my_Dir
+    End Function
+
 End Module
 
 ''' <summary>A test of the program's windows: whatever it leaves open is closed after it.</summary>

@@ -23,19 +23,6 @@ Public Class WallpaperDbTests
         Return Config_Read("category-" & my_ID, "", False)
     End Function
 
-    ''' <summary>A folder in the data folder with a blank image for each name.</summary>
-    Private Function Image_Folder(ParamArray my_Files() As String) As String
-        Dim my_Dir As String = DAT_Path.Replace("\", "/") & "Pics" & Now.Ticks & "/"
-        Directory.CreateDirectory(my_Dir)
-        For Each my_File As String In my_Files
-            Directory.CreateDirectory(Path.GetDirectoryName(my_Dir & my_File))
-            Using my_Bitmap As New Bitmap(320, 180)
-                my_Bitmap.Save(my_Dir & my_File, Imaging.ImageFormat.Png)
-            End Using
-        Next
-        Return my_Dir
-    End Function
-
     <Fact>
     Public Sub Start_downloads_the_lists_and_ticks_every_category_on_the_first_start()
         Dim my_Form = Start()
