@@ -2,11 +2,6 @@
 Public Class ImageTests
     Inherits ProgramTest
 
-    ''' <summary>Number of wallpapers the desktop stand-in was given.</summary>
-    Private Function Spi() As Integer
-        Return StubLog("MDW_USER32_LOG").Split(CChar(vbLf)).Count(Function(l) l.StartsWith("SPI 20 "))
-    End Function
-
     ''' <summary>The screen-sized BMP Set_Wallpaper wrote, read without locking it.</summary>
     Private Function Bmp() As Bitmap
         Using my_Stream As New MemoryStream(File.ReadAllBytes(DAT_Path & "MDWallpaper.bmp"))

@@ -8,11 +8,6 @@ Public Class MainWindowTests
         Return Forms().Form_Main
     End Function
 
-    ''' <summary>Number of wallpapers the desktop stand-in was given.</summary>
-    Private Function Spi() As Integer
-        Return StubLog("MDW_USER32_LOG").Split(CChar(vbLf)).Count(Function(l) l.StartsWith("SPI 20 "))
-    End Function
-
     ''' <summary>Clicks "New wallpaper" while a timer plays the user on each preview shown: the
     ''' control named for that preview is clicked (none: the countdown runs). Gives the IDs shown.</summary>
     Private Function Preview(ParamArray my_Clicks() As String) As List(Of String)

@@ -73,6 +73,11 @@ Friend Module TestEnv
         Return File.ReadAllText(my_File)
     End Function
 
+    ''' <summary>Number of wallpapers the desktop stand-in was given.</summary>
+    Public Function Spi() As Integer
+        Return StubLog("MDW_USER32_LOG").Split(CChar(vbLf)).Count(Function(l) l.StartsWith("SPI 20 "))
+    End Function
+
     ''' <summary>Clicks a control as the user does (a check box toggles first).</summary>
     Public Sub ClickOn(my_Control As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(my_Control, {EventArgs.Empty})

@@ -72,8 +72,9 @@ Module WebStub
                         my_Type = ContentType(Path.GetExtension(my_File))
                     End If
                 End If
-                If my_Status <> 200 Then my_Body = Encoding.ASCII.GetBytes(my_Status & If(my_Status = 404, " Not Found", " Method Not Allowed") & vbLf)
-                Dim my_Head As String = "HTTP/1.1 " & my_Status & If(my_Status = 200, " OK", If(my_Status = 404, " Not Found", " Method Not Allowed")) & vbCrLf &
+                Dim my_Reason As String = If(my_Status = 200, " OK", If(my_Status = 404, " Not Found", " Method Not Allowed"))
+                If my_Status <> 200 Then my_Body = Encoding.ASCII.GetBytes(my_Status & my_Reason & vbLf)
+                Dim my_Head As String = "HTTP/1.1 " & my_Status & my_Reason & vbCrLf &
                     "Content-Type: " & my_Type & vbCrLf & "Content-Length: " & my_Body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf
                 Dim my_Bytes As Byte() = Encoding.ASCII.GetBytes(my_Head)
                 my_Stream.Write(my_Bytes, 0, my_Bytes.Length)
