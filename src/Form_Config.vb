@@ -49,6 +49,8 @@ Public Class Form_Config
         ' 0 means any size. Any other value is a width that matches a radio button Tag. Values not
         ' listed here fall back to the 1920 button.
         Select Case MDW_WallpaperSize
+            Case 1600
+                RB_Size_1600.Checked = True
             Case 1440
                 RB_Size_1440.Checked = True
             Case 1280

@@ -564,6 +564,7 @@ Public Class Form_Gallery
             Exit Sub
         End If
         If e.Button <> Windows.Forms.MouseButtons.Left And e.Button <> Windows.Forms.MouseButtons.Right Then Exit Sub
+        If MDWgalleryWall(sender.tag).MDW_WallpaperACTIVE_URL = "" Then Exit Sub
         Dim my_setWall As Boolean = False
         ' Left click (my_setWall True) saves and shows the image at full size. Right click applies
         ' it as the wallpaper.
@@ -573,9 +574,6 @@ Public Class Form_Gallery
         Button_Refresh_Gallery.Text = PRV_Button_DisabledWall
         Application.DoEvents()
         Try
-            ' Exit Sub here returns before the button text and cursor are restored at the end.
-            If MDWgalleryWall(sender.tag).MDW_WallpaperACTIVE_URL = "" Then Exit Sub
-
             init_Proxy()
 
             Dim my_Error As Boolean = False

@@ -753,6 +753,7 @@ Partial Public Class Form_Main
         If download_Categories() Then
             build_Categories()
             update_WallList(False, True)
+            If MDW_RandomWall Then Button_Refresh_Random_Click(Nothing, Nothing)
         End If
     End Sub
 

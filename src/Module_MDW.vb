@@ -556,14 +556,17 @@ Public Module Module_MDW
                 Update_LOG("ERROR [Set_Wallpaper(" & my_File & ")] [the desktop refused the wallpaper]", False, "", False)
                 Return False
             End If
-            ' Only a downloaded wallpaper is removed, never an image of the user's own folder.
-            If Not MDW_KeepWallpaper AndAlso my_File.Replace("/", "\").StartsWith(MDW_WallpapersPIC_Path.Replace("/", "\"), StringComparison.OrdinalIgnoreCase) Then
+            ' An unkept download stays while it is the desktop's wallpaper and is removed once another
+            ' is set; only a downloaded wallpaper is removed, never an image of the user's own folder.
+            Static tmp_Last As String = ""
+            If Not MDW_KeepWallpaper AndAlso tmp_Last <> my_File AndAlso tmp_Last.Replace("/", "\").StartsWith(MDW_WallpapersPIC_Path.Replace("/", "\"), StringComparison.OrdinalIgnoreCase) Then
                 Try
-                    IO.File.Delete(my_File)
+                    IO.File.Delete(tmp_Last)
                 Catch ex As Exception
-                    Update_LOG("ERROR [Set_Wallpaper.delete(" & my_File & ")] [" & ex.Message & "]", False, "", False)
+                    Update_LOG("ERROR [Set_Wallpaper.delete(" & tmp_Last & ")] [" & ex.Message & "]", False, "", False)
                 End Try
             End If
+            tmp_Last = If(MDW_KeepWallpaper, "", my_File)
             If DAT_SysTrayMsg Then Form_Main.NotifyIcon_MDW.ShowBalloonTip(3000, PRG_Title, "The wallpaper was changed", ToolTipIcon.Info)
             Return True
         Catch ex As Exception

@@ -33,6 +33,12 @@ Public Class GalleryTests
         Assert.Equal(2, Load(my_Gallery, "@GROUP:Minimal").Count)
         Assert.Equal("These images are automatically saved to hdd", my_Gallery.Label_SaveImg.Text)
         Assert.True(File.Exists(MDW_WallpapersPIC_Path & "minimal\min004.jpg"))
+        ' A box left unused (the category ran out) changes nothing when clicked.
+        Dim my_Text As String = my_Gallery.Button_Refresh_Gallery.Text
+        MouseClickOn(my_Gallery.Panel_Gallery.Controls.OfType(Of PictureBox)().First(Function(p) p.Image Is my_Gallery.PB_Dwl.Image), MouseButtons.Left)
+        Assert.True(my_Gallery.Button_Refresh_Gallery.Enabled)
+        Assert.Equal(my_Text, my_Gallery.Button_Refresh_Gallery.Text)
+        Assert.Equal(Cursors.Default, my_Gallery.Cursor)
         ClickOn(my_Gallery.Button_GroupBy)
         Assert.Equal("S", Config_Read("galleryGroupBy", "", False))
         Assert.Equal(8, my_Gallery.Panel_Wallpapers_Category.Controls.OfType(Of Button)().Count)

@@ -55,16 +55,17 @@ Public Class ImageTests
         Assert.Equal(MDWrandomWall(1).MDW_WallpaperACTIVE, my_File)
         Assert.True(File.Exists(my_File))
 
-        ' Mono's X clipboard tells that it holds an image but gives none back (GetImage is Nothing).
-        Clipboard.Clear()
-        M.TSM_FU_CopyImage.PerformClick()
-        Assert.True(Clipboard.ContainsImage())
-
         Dim my_Count As Integer = Spi()
         M.TSM_FU_SetWallpaper.PerformClick()
         Assert.Equal(my_Count + 1, Spi())
         Assert.EndsWith("MDWallpaper.bmp", StubLog("MDW_USER32_LOG").Trim())
         Assert.Equal(New Size(1920, 1080), Bmp().Size)
+
+        ' Once set, the image is still there to copy. Mono's X clipboard tells that it holds an
+        ' image but gives none back (GetImage is Nothing).
+        Clipboard.Clear()
+        M.TSM_FU_CopyImage.PerformClick()
+        Assert.True(Clipboard.ContainsImage())
 
         M.TSM_FU_BrowseDirectory.PerformClick()
         Dim my_Dir As String = Path.GetDirectoryName(my_File.Replace("\"c, "/"c))
@@ -101,17 +102,28 @@ Public Class ImageTests
         Assert.Equal(my_Count, Spi())
         Assert.False(File.Exists(DAT_Path & "MDWallpaper.bmp"))
 
-        Dim my_Download As String = MakeImage(MDW_WallpapersPIC_Path & "sea\sea001.png", 1920, 1080)
+        Dim my_First As String = MakeImage(MDW_WallpapersPIC_Path & "sea\sea001.png", 1920, 1080)
+        Dim my_Second As String = MakeImage(MDW_WallpapersPIC_Path & "sea\sea002.png", 1920, 1080)
+        ' Kept copies all stay.
         MDW_KeepWallpaper = True
-        Assert.True(Set_Wallpaper(my_Download, "MDWallpaper.bmp", True))
-        Assert.True(File.Exists(my_Download))
+        Assert.True(Set_Wallpaper(my_First, "MDWallpaper.bmp", True))
+        Assert.True(Set_Wallpaper(my_Second, "MDWallpaper.bmp", True))
+        Assert.True(File.Exists(my_First) And File.Exists(my_Second))
+        ' An unkept download stays while it is the wallpaper, set again or not, and goes when another is set.
         MDW_KeepWallpaper = False
-        Assert.True(Set_Wallpaper(my_Download, "MDWallpaper.bmp", True))
-        Assert.False(File.Exists(my_Download))
+        Assert.True(Set_Wallpaper(my_First, "MDWallpaper.bmp", True))
+        Assert.True(Set_Wallpaper(my_First, "MDWallpaper.bmp", True))
+        Assert.True(File.Exists(my_First))
+        Assert.True(Set_Wallpaper(my_Second, "MDWallpaper.bmp", True))
+        Assert.False(File.Exists(my_First))
+        Assert.True(File.Exists(my_Second))
+        ' The user's own image is never removed.
         Dim my_Local As String = MakeImage(DAT_Path & "mine\own.png", 1920, 1080)
         Assert.True(Set_Wallpaper(my_Local, "MDWallpaper.bmp", True))
+        Assert.False(File.Exists(my_Second))
+        Assert.True(Set_Wallpaper(MakeImage(MDW_WallpapersPIC_Path & "sea\sea003.png", 1920, 1080), "MDWallpaper.bmp", True))
         Assert.True(File.Exists(my_Local))
-        Assert.Equal(my_Count + 3, Spi())
+        Assert.Equal(my_Count + 7, Spi())
     End Sub
 
 End Class

@@ -21,7 +21,8 @@ Public Class MainWindowTests
                 If Now > my_End Then PRG_Exit = True
                 Dim my_Form As Form_Preview = Application.OpenForms.OfType(Of Form_Preview)().FirstOrDefault(Function(f) f.Visible)
                 Dim my_ID As String = MDW_activeWall.MDW_WallpaperACTIVE_ID
-                If my_Form Is Nothing OrElse DAT_Preview_Redownload OrElse my_Seen.Contains(my_ID) Then Exit Sub
+                ' show_Form has filled the preview once it starts the countdown (Load pumps messages before).
+                If my_Form Is Nothing OrElse Not my_Form.Timer_Wait.Enabled OrElse DAT_Preview_Redownload OrElse my_Seen.Contains(my_ID) Then Exit Sub
                 my_Author_OK = my_Author_OK And my_Form.Label_Author.Text = "Author: " & MDW_activeWall.MDW_WallpaperACTIVE_Author
                 my_Seen.Add(my_ID)
                 If my_Seen.Count <= my_Clicks.Length Then ClickOn(my_Form.Controls.Find(my_Clicks(my_Seen.Count - 1), True)(0))

@@ -43,7 +43,7 @@ Public Class SettingsAndWebTests
         Try
             Restart()
             Dim my_Cfg As Form_Config = Forms().Form_Config
-            ClickOn(my_Cfg.RB_Size_1280)
+            ClickOn(my_Cfg.RB_Size_1600)
             ClickOn(my_Cfg.CK_Resize_Center)
             ClickOn(my_Cfg.CK_KeepCopy)
             ClickOn(my_Cfg.CK_HideMsgs)
@@ -55,13 +55,13 @@ Public Class SettingsAndWebTests
             ClickOn(my_Cfg.CK_Recreate_Systray)
 
             Restart()
-            Assert.Equal(1280, MDW_WallpaperSize)
+            Assert.Equal(1600, MDW_WallpaperSize)
             Assert.Equal({False, True, False, True, False, True}, {MDW_WallpaperCrop, MDW_KeepWallpaper, DAT_SysTrayMsg, MDW_AutoSelect_New_Categories, MDW_Show_New_Categories, MDW_Disable_Form_Background})
             Assert.Equal(120, DAT_TIMER_Autostart)
             Assert.False(Forms().Form_Main.Timer_SystrayRecreate.Enabled)
             my_Cfg = Forms().Form_Config
             Assert.Equal({True, True, False, True, True, True, True, False, True, True, False},
-                         {my_Cfg.CK_Size_Specific.Checked, my_Cfg.RB_Size_1280.Checked, my_Cfg.CK_Resize_Crop.Checked, my_Cfg.CK_Resize_Center.Checked, my_Cfg.CK_KeepCopy.Checked, my_Cfg.CK_HideMsgs.Checked,
+                         {my_Cfg.CK_Size_Specific.Checked, my_Cfg.RB_Size_1600.Checked, my_Cfg.CK_Resize_Crop.Checked, my_Cfg.CK_Resize_Center.Checked, my_Cfg.CK_KeepCopy.Checked, my_Cfg.CK_HideMsgs.Checked,
                           my_Cfg.CK_AutoSelect_New_Categories.Checked, my_Cfg.CK_Show_New_Categories.Checked, my_Cfg.CK_Disable_Background.Checked, my_Cfg.CK_Autostart_Wait.Checked, my_Cfg.CK_Recreate_Systray.Checked})
             Assert.Equal("120", my_Cfg.CB_Autostart_Wait_Time.Text)
 

@@ -51,13 +51,17 @@ Public Class WallpaperDbTests
 
     <Fact>
     Public Sub A_failed_categories_download_shows_the_button_that_retries_it()
-        Dim my_Form = Start("proxy", "Y", "proxyAddress", "http://127.0.0.1", "proxyPort", "1")
+        Dim my_Form = Start("randomGallery", "Y", "proxy", "Y", "proxyAddress", "http://127.0.0.1", "proxyPort", "1")
+        Dim my_Previews As PictureBox() = {my_Form.PB_Random1, my_Form.PB_Random2, my_Form.PB_Random3, my_Form.PB_Random4}
         Assert.True(my_Form.Button_Dwl_Categories.Visible)
         Assert.Empty(Boxes(my_Form))
+        Assert.All(my_Previews, Sub(p) Assert.Null(p.Image))
         Config_Save("proxy", "N", "", False, False)
         ClickOn(my_Form.Button_Dwl_Categories)
         Assert.False(my_Form.Button_Dwl_Categories.Visible)
         Assert.Equal(4, Boxes(my_Form).Count)
+        ' As after a normal start: the random previews are filled.
+        Assert.All(my_Previews, Sub(p) Assert.NotNull(p.Image))
     End Sub
 
     <Fact>
