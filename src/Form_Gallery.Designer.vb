@@ -224,7 +224,7 @@ Partial Class Form_Gallery
         Me.Label_SaveImage.Name = "Label_SaveImage"
         Me.Label_SaveImage.Size = New System.Drawing.Size(574, 20)
         Me.Label_SaveImage.TabIndex = 145
-        Me.Label_SaveImage.Text = "[LEFT CLICK] view image in full size - [RIGHT CLICK] set image as wallpaper"
+        Me.Label_SaveImage.Text = "[LEFT CLICK] set image as wallpaper - [RIGHT CLICK] view image in full size"
         Me.Label_SaveImage.Visible = False
         '
         'Label_mydailywallpapercom

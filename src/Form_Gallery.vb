@@ -136,6 +136,13 @@ Public Class Form_Gallery
         Button_Refresh_Gallery.Enabled = False
         Button_Refresh_Gallery.Text = PRV_Button_Disabled
         Panel_Gallery.AutoScroll = False
+        ' The boxes and their own thumbnails are released; the download image is shared.
+        For Each my_Old As Control In New ArrayList(Panel_Gallery.Controls)
+            Dim my_PB As PictureBox = TryCast(my_Old, PictureBox)
+            If my_PB Is Nothing Then Continue For
+            If my_PB.Image IsNot Nothing And my_PB.Image IsNot PB_Dwl.Image Then my_PB.Image.Dispose()
+            my_PB.Dispose()
+        Next
         Panel_Gallery.Controls.Clear()
         Try
             Dim my_Local_Browse As Boolean = False
@@ -566,8 +573,8 @@ Public Class Form_Gallery
         If e.Button <> Windows.Forms.MouseButtons.Left And e.Button <> Windows.Forms.MouseButtons.Right Then Exit Sub
         If MDWgalleryWall(sender.tag).MDW_WallpaperACTIVE_URL = "" Then Exit Sub
         Dim my_setWall As Boolean = False
-        ' Left click (my_setWall True) saves and shows the image at full size. Right click applies
-        ' it as the wallpaper.
+        ' Left click (my_setWall True) applies the image as the wallpaper. Right click saves it and
+        ' shows it at full size.
         If e.Button = Windows.Forms.MouseButtons.Left Then my_setWall = True
         Me.Cursor = Cursors.WaitCursor
         Button_Refresh_Gallery.Enabled = False
@@ -595,7 +602,7 @@ Public Class Form_Gallery
                 Application.DoEvents()
                 Label_SaveImage.Visible = True
             End If
-            If my_Error = False And my_setWall = False Then
+            If my_Error = False And my_setWall = True Then
                 Button_Refresh_Gallery.Text = "Setting wallpaper..."
                 Application.DoEvents()
                 If Set_Wallpaper(MDWgalleryWall(sender.tag).MDW_WallpaperACTIVE, "MDWallpaper.bmp", MDW_WallpaperCrop) Then
@@ -610,7 +617,7 @@ Public Class Form_Gallery
                     MDW_activeWall.MDW_WallpaperACTIVE_AuthorCategory = MDWgalleryWall(sender.tag).MDW_WallpaperACTIVE_AuthorCategory
                     Form_Main.update_Author_Info()
                 End If
-            ElseIf my_Error = False And my_setWall = True Then
+            ElseIf my_Error = False And my_setWall = False Then
                 Try
                     sender.BorderStyle = BorderStyle.None
                 Catch ex As Exception

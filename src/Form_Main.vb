@@ -100,7 +100,9 @@ Partial Public Class Form_Main
             Show_Wait_Panel("")
             Button_Refresh_Random_EnaDis(True)
         Catch ex As Exception
+            sender.enabled = True
             Show_Wait_Panel("")
+            Button_Refresh_Random_EnaDis(True)
             Update_LOG("ERROR [Button_SetWall_Click()] [" & ex.Message & "]", False, "", False)
             GA_Report_ERR("Button_SetWall_Click.err_" & ex.Message)
         End Try

@@ -57,7 +57,7 @@ Public Class Form_Preview
             PB_Wallpaper.Image = Read_Image(MDW_activeWall.MDW_WallpaperACTIVE, True)
         End If
 
-        Dim ToolTip1 As New ToolTip()
+        Dim ToolTip1 As New ToolTip(components)
         ToolTip1.ToolTipIcon = ToolTipIcon.None
         ToolTip1.ShowAlways = False
         ToolTip1.UseAnimation = True
@@ -65,7 +65,7 @@ Public Class Form_Preview
         ToolTip1.ReshowDelay = 1
         ToolTip1.SetToolTip(PB_Wallpaper, "Click to change wallpaper")
 
-        ToolTip1 = New ToolTip()
+        ToolTip1 = New ToolTip(components)
         ToolTip1.ToolTipIcon = ToolTipIcon.None
         ToolTip1.ShowAlways = False
         ToolTip1.UseAnimation = True
@@ -73,7 +73,7 @@ Public Class Form_Preview
         ToolTip1.ReshowDelay = 1
         ToolTip1.SetToolTip(PB_Apply, "Click to change wallpaper")
 
-        ToolTip1 = New ToolTip()
+        ToolTip1 = New ToolTip(components)
         ToolTip1.ToolTipIcon = ToolTipIcon.None
         ToolTip1.ShowAlways = False
         ToolTip1.UseAnimation = True
@@ -88,7 +88,7 @@ Public Class Form_Preview
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
 
         Try
-            e.Graphics.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
         Catch ex As Exception
 
         End Try
@@ -110,6 +110,7 @@ Public Class Form_Preview
         PRV_Opacity += 0.01
         If PRV_Opacity >= 1 Then
             PRV_Opacity = 1
+            Me.Opacity = PRV_Opacity
         Else
             Me.Opacity = PRV_Opacity
             Timer_Show.Enabled = True

@@ -695,7 +695,7 @@ Public Module Module_MDW
     ''' </summary>
     Public Sub Layout_Categories(ByVal my_Panel As Panel, ByVal MDWcategoriesList_res As ArrayList, ByVal DEBUG_alsoDisabled As Boolean, ByVal my_New_Item As Func(Of String, Control))
         While my_Panel.Controls.Count <> 0
-            my_Panel.Controls.Remove(my_Panel.Controls(0))
+            my_Panel.Controls(0).Dispose()
         End While
 
         Dim Cat_Desc As String = ""

@@ -44,16 +44,17 @@ Public Class GalleryTests
         Assert.Equal(8, my_Gallery.Panel_Wallpapers_Category.Controls.OfType(Of Button)().Count)
         Dim my_Thumbs = Load(my_Gallery, "nature")
         Assert.Equal(2, my_Thumbs.Count)
-        ' Left click: the whole image is saved and shown.
+        ' Right click: the whole image is saved and shown, and the wallpaper stays.
         Dim my_Wall As STC_Wallpaper = MDWgalleryWall(CInt(my_Thumbs(0).Tag))
-        MouseClickOn(my_Thumbs(0), MouseButtons.Left)
+        Dim my_Log As Integer = StubLog("MDW_USER32_LOG").Length
+        MouseClickOn(my_Thumbs(0), MouseButtons.Right)
         Assert.True(File.Exists(my_Wall.MDW_WallpaperACTIVE))
         Assert.True(FORM_FullImage.Visible)
         Assert.Equal(my_Wall.MDW_WallpaperACTIVE, CStr(FORM_FullImage.Tag))
-        ' Right click: the desktop is given the wallpaper.
+        Assert.Equal("", StubLog("MDW_USER32_LOG").Substring(my_Log))
+        ' Left click, as the title says: the desktop is given the wallpaper.
         my_Wall = MDWgalleryWall(CInt(my_Thumbs(1).Tag))
-        Dim my_Log As Integer = StubLog("MDW_USER32_LOG").Length
-        MouseClickOn(my_Thumbs(1), MouseButtons.Right)
+        MouseClickOn(my_Thumbs(1), MouseButtons.Left)
         Assert.StartsWith("SPI 20 ", StubLog("MDW_USER32_LOG").Substring(my_Log))
         Assert.Equal(my_Wall.MDW_WallpaperACTIVE_URL, MDW_activeWall.MDW_WallpaperACTIVE_URL)
         Assert.True(Opens(my_Gallery, "/Wallpapers/nature"))
