@@ -252,7 +252,7 @@ Public Class Form_Config
     ''' <summary>
     ''' Bound to Click, not CheckedChanged, so setting Checked in Form_Config_Load saves nothing.
     ''' </summary>
-    Private Sub CK_Size_Any_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CK_Size_Any.Click
+    Private Sub CK_Size_Any_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CK_Size_Any.Click
 
         If CK_Size_Any.Checked = True Then
             CK_Size_Specific.Checked = False
@@ -262,45 +262,45 @@ Public Class Form_Config
             ' Checked is set before the call, so the other handler takes its True branch and the
             ' two handlers do not call each other in a loop.
             CK_Size_Specific.Checked = True
-            CK_Size_Specific_CheckedChanged(Nothing, Nothing)
+            CK_Size_Specific_Click(Nothing, Nothing)
         End If
 
     End Sub
 
 
-    Private Sub CK_Size_Specific_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CK_Size_Specific.Click
+    Private Sub CK_Size_Specific_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CK_Size_Specific.Click
 
         If CK_Size_Specific.Checked = True Then
             CK_Size_Any.Checked = False
 
-            Dim controlloop As Object
+            Dim my_Control As Object
 
             ' Only the radio buttons carry a Tag. The checkboxes have no Tag, so the late-bound
             ' comparison with "" skips them. The first checked button wins, for example Tag "1440"
             ' saves "1440" and sets the size to 1440.
-            For Each controlloop In GroupBox_Wallpapers_Resolutions.Controls
-                If controlloop.tag <> "" Then
-                    If controlloop.checked = True Then
-                        Config_Save("wallpaperSize", controlloop.tag, "", False, False)
-                        MDW_WallpaperSize = Convert.ToInt32(controlloop.tag)
+            For Each my_Control In GroupBox_Wallpapers_Resolutions.Controls
+                If my_Control.tag <> "" Then
+                    If my_Control.checked = True Then
+                        Config_Save("wallpaperSize", my_Control.tag, "", False, False)
+                        MDW_WallpaperSize = Convert.ToInt32(my_Control.tag)
                         Exit For
                     End If
                 End If
             Next
 
         Else
-            ' Checked is set before the call, so CK_Size_Any_CheckedChanged takes its True branch
+            ' Checked is set before the call, so CK_Size_Any_Click takes its True branch
             ' and the calls end there.
             CK_Size_Any.Checked = True
-            CK_Size_Any_CheckedChanged(Nothing, Nothing)
+            CK_Size_Any_Click(Nothing, Nothing)
         End If
 
     End Sub
 
 
-    Private Sub RB_Size_1024_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_Size_1024.Click, RB_Size_1280.Click, RB_Size_1440.Click, RB_Size_1600.Click, RB_Size_1920.Click
+    Private Sub RB_Size_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_Size_1024.Click, RB_Size_1280.Click, RB_Size_1440.Click, RB_Size_1600.Click, RB_Size_1920.Click
         CK_Size_Specific.Checked = True
-        CK_Size_Specific_CheckedChanged(Nothing, Nothing)
+        CK_Size_Specific_Click(Nothing, Nothing)
     End Sub
 
 
