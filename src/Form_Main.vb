@@ -51,11 +51,11 @@ Partial Public Class Form_Main
 
     Private Sub Button_SetWall_Click(sender As Object, e As EventArgs) Handles Button_SetWall_1.Click, Button_SetWall_2.Click, Button_SetWall_3.Click, Button_SetWall_4.Click
         Try
-            Dim is_R As Boolean = False
+            Dim is_Preview As Boolean = False
             ' The four preview boxes open the image full size, while any other sender sets it as
             ' the desktop background.
             If sender Is PB_Random1 Or sender Is PB_Random2 Or sender Is PB_Random3 Or sender Is PB_Random4 Then
-                is_R = True
+                is_Preview = True
             End If
 
             ' The sender's Tag is the index into MDWrandomWall; an empty URL means that slot was
@@ -76,8 +76,7 @@ Partial Public Class Form_Main
                 Dim PB_tmpIMG As Image = sender.image
                 sender.image = PB_Dwl.Image
                 Show_Wait_Panel("Downloading wallpaper")
-                Dim MDW_Download As Byte() = WEB_Download(MDWrandomWall(CInt(sender.tag)).MDW_WallpaperACTIVE_URL, MDWrandomWall(CInt(sender.tag)).MDW_WallpaperACTIVE, False, ProgressBar_Dwl, False, False, False, False, False, True)
-                If IsNothing(MDW_Download) = True Then
+                If WEB_Download(MDWrandomWall(CInt(sender.tag)).MDW_WallpaperACTIVE_URL, MDWrandomWall(CInt(sender.tag)).MDW_WallpaperACTIVE, False, ProgressBar_Dwl, False, False, False, False, False, True) Is Nothing Then
                     err_DL = True
                     my_MsgBox("Error downloading wallpaper, please retry", MessageBoxIcon.Error, False)
                 End If
@@ -86,7 +85,7 @@ Partial Public Class Form_Main
             End If
 
             If err_DL = False Then
-                If is_R = True Then
+                If is_Preview = True Then
                     ShowFull_Image(MDWrandomWall(CInt(sender.tag)).MDW_WallpaperACTIVE, MDWrandomWall(CInt(sender.tag)).MDW_WallpaperACTIVE, True, True, Nothing)
                 Else
                     Show_Wait_Panel("Setting wallpaper")
@@ -246,14 +245,14 @@ Partial Public Class Form_Main
 #Region "GALLERY"
 
     Private Sub TSM_Cat_Select_Click(sender As System.Object, e As System.EventArgs) Handles TSM_Cat_Select.Click, TSM_Cat_Deselect.Click
-        Dim my_openGroup As String = CStr(sender.tag)
+        Dim my_Tag As String = CStr(sender.tag)
         Show_Wait_Panel("Saving config...")
         sender.enabled = False
         Dim act_Config As String
         Dim act_Bool As Boolean
         ' Tag "Y" or "-Y" selects every category and any other tag clears them all; each category
         ' is saved on its own.
-        If my_openGroup = "Y" Or my_openGroup = "-Y" Then
+        If my_Tag = "Y" Or my_Tag = "-Y" Then
             act_Config = "Y"
             act_Bool = True
         Else
@@ -268,17 +267,17 @@ Partial Public Class Form_Main
         ' otherwise only the "@GROUP:" header boxes are set.
         If MDW_GroupBySites = True Then
             For i = 0 To MDWcatDB.Length - 1
-                For Each My_ctrl In Panel_Wallpapers_Category.Controls
-                    If My_ctrl.tag = MDWcatDB(i).MDWcategoryID Then
-                        My_ctrl.checked = act_Bool
+                For Each my_Control In Panel_Wallpapers_Category.Controls
+                    If my_Control.tag = MDWcatDB(i).MDWcategoryID Then
+                        my_Control.checked = act_Bool
                         Exit For
                     End If
                 Next
             Next
         Else
-            For Each My_ctrl In Panel_Wallpapers_Category.Controls
-                If Microsoft.VisualBasic.Left(CStr(My_ctrl.tag), 7) = "@GROUP:" Then
-                    My_ctrl.checked = act_Bool
+            For Each my_Control In Panel_Wallpapers_Category.Controls
+                If Microsoft.VisualBasic.Left(CStr(my_Control.tag), 7) = "@GROUP:" Then
+                    my_Control.checked = act_Bool
                 End If
             Next
         End If
@@ -976,8 +975,8 @@ Partial Public Class Form_Main
         Try
             init_Proxy()
             Dim my_Wall As New STC_Wallpaper
-            Dim HT As New Hashtable
-            If get_New_Wallpaper(my_Wall, HT) = False Then Exit Try
+            Dim HT_Loaded As New Hashtable
+            If get_New_Wallpaper(my_Wall, HT_Loaded) = False Then Exit Try
             ' Set before show_Form, which reads it.
             MDW_activeWall = my_Wall
             If DAT_Preview_Show Then
@@ -992,7 +991,7 @@ Partial Public Class Form_Main
                         If PRG_Exit Then Exit Try
                     Loop Until my_Preview.IsDisposed OrElse my_Preview.Visible = False OrElse DAT_Preview_Redownload
                     If DAT_Preview_Redownload = False Then Exit Do
-                    If get_New_Wallpaper(my_Wall, HT) = False Then
+                    If get_New_Wallpaper(my_Wall, HT_Loaded) = False Then
                         If my_Preview.IsDisposed = False Then my_Preview.Close_Cover()
                         MDW_activeWall = my_OldWall
                         Exit Try
@@ -1063,7 +1062,7 @@ Partial Public Class Form_Main
         Dim my_Button() As Button = {Button_SetWall_1, Button_SetWall_2, Button_SetWall_3, Button_SetWall_4}
         Try
             init_Proxy()
-            Dim HT As New Hashtable
+            Dim HT_Loaded As New Hashtable
             Dim my_Source_OK As Boolean = True
             If MDW_LocalGallery Then my_Source_OK = Update_Local_Gallery(False) AndAlso MDW_LocalGallery_FILES.Length > 0
             For i As Integer = 1 To 4
@@ -1073,7 +1072,7 @@ Partial Public Class Form_Main
                 Application.DoEvents()
                 MDWrandomWall(i) = New STC_Wallpaper
                 If my_Source_OK Then
-                    If Select_Random_Wallpaper(MDWrandomWall(i), False, 0, HT, Nothing, "", MDW_LocalGallery) = "!" Then my_OK = get_Thumb(MDWrandomWall(i))
+                    If Select_Random_Wallpaper(MDWrandomWall(i), False, 0, HT_Loaded, Nothing, "", MDW_LocalGallery) = "!" Then my_OK = get_Thumb(MDWrandomWall(i))
                     Report_Wall_Error(MDWrandomWall(i).MDW_Wallpaper_Errors)
                 End If
                 If my_OK Then
