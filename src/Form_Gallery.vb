@@ -185,13 +185,11 @@ Public Class Form_Gallery
             Dim Loop_Image As Integer = 0
             Dim my_Thumb_Width As Integer = 150
             Dim my_Thumb_Height As Integer = 84
-            Dim RK As New Random
+            Dim my_Random As New Random
             Dim HT_Loaded As New Hashtable
             PRV_HT_Dup = New Hashtable
 
-            Index_Img = -1
             Index_Row += 1
-            Dim my_Label As New Label
             Dim my_wall_desc As String = "resolution >= " & MDW_WallpaperSize
             If MDW_WallpaperSize = 0 Then my_wall_desc = "any resolution"
             If my_Local_Browse Then
@@ -260,7 +258,7 @@ Public Class Form_Gallery
                     Else
                         ' The category is drawn per thumbnail, so a group mixes images from all
                         ' its categories.
-                        my_Cat_Index = PRV_Categories(RK.Next(PRV_Categories.Count))
+                        my_Cat_Index = PRV_Categories(my_Random.Next(PRV_Categories.Count))
                     End If
 
                     my_Temp = Select_Random_Wallpaper(MDWgalleryWall(Index_Image), True, my_Cat_Index, HT_Loaded, Nothing, "", my_Local_Browse)
@@ -732,14 +730,14 @@ Public Class Form_Gallery
         PRV_GalleryObject = Nothing
         PRV_Categories = New ArrayList
         If Strings.Left(sender.tag, 7) = "@GROUP:" Then
-            Dim described_Group As String = Mid(sender.tag, 8)
-            If described_Group = "_LOCALWALLS" Then
+            Dim my_Group As String = Mid(sender.tag, 8)
+            If my_Group = "_LOCALWALLS" Then
                 ' The marker string is stored instead of an index, and
                 ' Button_Refresh_Gallery_Click checks PRV_Categories(0) for it.
-                PRV_Categories.Add(("_LOCALWALLS"))
+                PRV_Categories.Add("_LOCALWALLS")
             Else
                 For index As Integer = 0 To (MDWcatDB.Length - 1)
-                    If described_Group = MDWcatDB(index).MDWcategoryGroupMain Then
+                    If my_Group = MDWcatDB(index).MDWcategoryGroupMain Then
                         PRV_Categories.Add(index)
                     End If
                 Next

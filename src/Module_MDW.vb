@@ -634,15 +634,13 @@ Public Module Module_MDW
     ''' </summary>
     Public Function Group_Categories_List(ByVal DEBUG_alsoDisabled As Boolean) As ArrayList
         Dim MDWcategoriesList_res As New ArrayList
-        'gruop by first cat sites result
+        'group by category
         Dim my_DeviantArt_Added As Boolean
-        Dim my_bdsm_Added As Boolean
+        Dim my_NSFW_Added As Boolean
         MDWcategoriesList_res.Add("#category# #desc#Various Wallpapers Sites#")
         Dim my_GROUP_HT As New Hashtable
         Dim my_GROUP As String = ""
         Dim my_Item As String = ""
-        Dim my_Cat_Row As String = ""
-        Dim my_desc As String = ""
         Dim my_Row_Add As String = ""
         Dim my_Row_Add_End As String = ""
         For Each my_Item In MDWcategoriesList
@@ -656,8 +654,8 @@ Public Module Module_MDW
                 If my_Item.Contains("#row#") Then
                     my_Row_Add = "#Z_ROW-2# "
                     my_Row_Add_End = " #row#"
-                    If my_bdsm_Added = False Then MDWcategoriesList_res.Add("#Z_ROW-1# #category# #desc#Special categories (NSFW)#")
-                    my_bdsm_Added = True
+                    If my_NSFW_Added = False Then MDWcategoriesList_res.Add("#Z_ROW-1# #category# #desc#Special categories (NSFW)#")
+                    my_NSFW_Added = True
                 ElseIf my_GROUP.Contains("DArt: ") Then
                     my_Row_Add = "#Y_ROW-2# "
                     my_Row_Add_End = ""
@@ -721,28 +719,28 @@ Public Module Module_MDW
             If Cat_Desc.StartsWith("#category#") Or Cat_Desc.StartsWith("#category.disabled#") And DEBUG_alsoDisabled Then
                 my_Row_First = True
                 Index_Cols = -1
-                'categoy: group
+                'category: group
                 Index_Row += 1
                 'title label cat
-                Dim Label As New Label
-                Label.AutoSize = True
-                Label.BackColor = Color.Transparent
-                Label.Location = New Point(31, (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
-                Label.Tag = "-"
-                Label.Text = Parse_Page_Data(Cat_Desc, "#desc#|#", False, False, False, True)
+                Dim my_Title As New Label
+                my_Title.AutoSize = True
+                my_Title.BackColor = Color.Transparent
+                my_Title.Location = New Point(31, (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
+                my_Title.Tag = "-"
+                my_Title.Text = Parse_Page_Data(Cat_Desc, "#desc#|#", False, False, False, True)
                 'line cat
-                Dim Button_line As New Label
-                Button_line.Text = ""
-                Button_line.AutoSize = False
-                Button_line.BorderStyle = BorderStyle.FixedSingle
-                Button_line.BackColor = Color.Transparent
-                Button_line.Size = New Point(Cat_Row_W, 1)
-                Button_line.Tag = "-"
-                Button_line.Location = New Point(4, 7 + (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
-                my_Panel.Controls.Add(Label)
-                my_Panel.Controls.Add(Button_line)
+                Dim my_Line As New Label
+                my_Line.Text = ""
+                my_Line.AutoSize = False
+                my_Line.BorderStyle = BorderStyle.FixedSingle
+                my_Line.BackColor = Color.Transparent
+                my_Line.Size = New Point(Cat_Row_W, 1)
+                my_Line.Tag = "-"
+                my_Line.Location = New Point(4, 7 + (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
+                my_Panel.Controls.Add(my_Title)
+                my_Panel.Controls.Add(my_Line)
 
-                Label.BringToFront()
+                my_Title.BringToFront()
                 Index_Page += 1
             ElseIf Cat_Desc.StartsWith("#ck#") Or Cat_Desc.StartsWith("#ck.disabled#") And DEBUG_alsoDisabled Then
                 If Cat_Desc.Contains("#row#") Then
@@ -766,32 +764,32 @@ Public Module Module_MDW
                 If Index_Cols >= my_Cat_Cols_Temp Then Index_Cols = 0 : If my_Row_First = False Then Index_Row += 1
                 my_Row_First = False
                 Dim my_Tag As String = Parse_Page_Data(Cat_Desc, "#tag#|#", False, False, False, True)
-                Dim Button As Control = my_New_Item(my_Tag)
-                Button.Size = New Point(my_Cat_width_temp, Cat_Row)
+                Dim my_Item As Control = my_New_Item(my_Tag)
+                my_Item.Size = New Point(my_Cat_width_temp, Cat_Row)
                 ' Index_Page was already incremented by the title, so the first group sits below
                 ' its title: title y = 10, first button y = 13 + 2 + 8 + 5 = 28.
-                Button.Location = New Point(4 + (Index_Cols * my_Cat_width_temp) + 2 + (Index_Cols * 2), (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + ((Index_Page - 1) * 8) + (Index_Page * 5))
+                my_Item.Location = New Point(4 + (Index_Cols * my_Cat_width_temp) + 2 + (Index_Cols * 2), (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + ((Index_Page - 1) * 8) + (Index_Page * 5))
                 ' The tag is either "@GROUP:" plus a group name or a category ID.
                 ' Load_Gallery_Category and TSM_Cat_Select_Click branch on that prefix.
-                Button.Tag = my_Tag
-                Button.Text = Parse_Page_Data(Cat_Desc, "#desc#|#", False, False, False, True).Replace("DArt: ", "")
-                If Button.Text.Contains("nudity") Then Button.BackColor = Color.HotPink
-                my_Panel.Controls.Add(Button)
+                my_Item.Tag = my_Tag
+                my_Item.Text = Parse_Page_Data(Cat_Desc, "#desc#|#", False, False, False, True).Replace("DArt: ", "")
+                If my_Item.Text.Contains("nudity") Then my_Item.BackColor = Color.HotPink
+                my_Panel.Controls.Add(my_Item)
 
             End If
         Next
         ' A borderless 10 px spacer after the last row leaves a margin at the bottom of the
         ' scrolled panel.
         Index_Row += 1
-        Dim Button_line_label As New Label
-        Button_line_label.Text = ""
-        Button_line_label.AutoSize = False
-        Button_line_label.BorderStyle = BorderStyle.None
-        Button_line_label.BackColor = Color.Transparent
-        Button_line_label.Size = New Point(Cat_Row_W, 10)
-        Button_line_label.Tag = "-"
-        Button_line_label.Location = New Point(4, 7 + (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
-        my_Panel.Controls.Add(Button_line_label)
+        Dim my_Spacer As New Label
+        my_Spacer.Text = ""
+        my_Spacer.AutoSize = False
+        my_Spacer.BorderStyle = BorderStyle.None
+        my_Spacer.BackColor = Color.Transparent
+        my_Spacer.Size = New Point(Cat_Row_W, 10)
+        my_Spacer.Tag = "-"
+        my_Spacer.Location = New Point(4, 7 + (Index_Page * Cat_Height) + (Index_Row * Cat_Row) + 2 + (Index_Row * 2) + 8 + (Index_Page * 8) + (Index_Page * 5))
+        my_Panel.Controls.Add(my_Spacer)
     End Sub
 
 #End Region
