@@ -10,22 +10,14 @@ Public Class Form_Preview
 
         Select Case DAT_Preview_Pos
             Case "TL"
-                Dim screenX As Integer = 0
-                Dim screenY As Integer = 0
-                Me.Location = New System.Drawing.Point(screenX, screenY)
+                Me.Location = New System.Drawing.Point(0, 0)
             Case "TR"
-                Dim screenX As Integer = Screen.PrimaryScreen.WorkingArea.Width - Me.Width
-                Dim screenY As Integer = 0
-                Me.Location = New System.Drawing.Point(screenX, screenY)
+                Me.Location = New System.Drawing.Point(Screen.PrimaryScreen.WorkingArea.Width - Me.Width, 0)
             Case "BL"
-                Dim screenX As Integer = 0
-                Dim screenY As Integer = Screen.PrimaryScreen.WorkingArea.Height - Me.Height
-                Me.Location = New System.Drawing.Point(screenX, screenY)
+                Me.Location = New System.Drawing.Point(0, Screen.PrimaryScreen.WorkingArea.Height - Me.Height)
             ' Bottom-right is used for any other value, including an unset one.
             Case Else
-                Dim screenX As Integer = Screen.PrimaryScreen.WorkingArea.Width - Me.Width
-                Dim screenY As Integer = Screen.PrimaryScreen.WorkingArea.Height - Me.Height
-                Me.Location = New System.Drawing.Point(screenX, screenY)
+                Me.Location = New System.Drawing.Point(Screen.PrimaryScreen.WorkingArea.Width - Me.Width, Screen.PrimaryScreen.WorkingArea.Height - Me.Height)
         End Select
 
         Me.TopMost = True
