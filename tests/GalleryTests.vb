@@ -1,4 +1,4 @@
-' Issue 5: the gallery's thumbnails of a category, a group, a #direct# category and the local folder.
+' The gallery's thumbnails of a category, a group, a #direct# category and the local folder.
 Public Class GalleryTests
     Inherits ProgramTest
 

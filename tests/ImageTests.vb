@@ -1,4 +1,4 @@
-' Issue 6: the full-size image's menu and Set_Wallpaper's fitting and keep-copy rules.
+' The full-size image's menu and Set_Wallpaper's fitting and keep-copy rules.
 Public Class ImageTests
     Inherits ProgramTest
 

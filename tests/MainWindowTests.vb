@@ -1,4 +1,4 @@
-' Issue 7: the main window's flows: start, new wallpaper (with its preview), random previews, tray, autostart.
+' The main window's flows: start, new wallpaper (with its preview), random previews, tray, autostart.
 Public Class MainWindowTests
     Inherits ProgramTest
 

@@ -1,4 +1,4 @@
-' Issue 5: the wallpaper database, its categories, the random choice and the local folder.
+' The wallpaper database, its categories, the random choice and the local folder.
 Public Class WallpaperDbTests
     Inherits ProgramTest
 
